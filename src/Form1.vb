@@ -320,6 +320,9 @@ Public Class Form1
 
     Private Sub ExitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click
         isexit = True
+        ' The tray icon is taken down before the form closes; under Mono an icon left to the
+        ' finalizer crashes or hangs the exit.
+        NotifyIcon1.Visible = False
         Me.Close()
     End Sub
 

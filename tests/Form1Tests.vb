@@ -155,6 +155,7 @@ Public Class Form1Tests
 
         form.ExitToolStripMenuItem.PerformClick()
         Assert.True(form.IsDisposed)
+        Assert.False(form.NotifyIcon1.Visible)
     End Sub
 
 End Class
