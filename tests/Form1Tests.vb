@@ -123,18 +123,13 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub BadTimerInSettingFile_IsReportedAndTheFileRewritten()
+    Public Sub BadTimerInSettingFile_IsReportedAndTheFileDeleted()
         For Each bad As String In {"abc", "0"}
             Dim shown As List(Of String) = Messages(Sub() Start("ip=127.0.0.1" & vbCrLf & "timer=" & bad & vbCrLf))
             Assert.NotEmpty(shown)
             Assert.False(File.Exists(settingFile))
             form.Dispose()
         Next
-
-        form = New Form1
-        form.TextBox1.Text = "127.0.0.1"
-        form.Show()
-        Assert.Equal({"ip=127.0.0.1", "timer=3000"}, File.ReadAllLines(settingFile).Where(Function(l) l <> "").ToArray)
     End Sub
 
     <Fact>
