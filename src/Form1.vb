@@ -145,7 +145,7 @@ Public Class Form1
 
     Public Sub gettarget()
 
-        ' If the ping throws, networkstate keeps its previous value.
+        ' A ping that throws, as for a name that no longer resolves, counts as disconnected.
         Try
             Dim b As Boolean = My.Computer.Network.Ping(getip)
             If b Then
@@ -154,7 +154,7 @@ Public Class Form1
                 networkstate = False
             End If
         Catch ex As Exception
-
+            networkstate = False
         End Try
 
     End Sub
@@ -261,10 +261,10 @@ Public Class Form1
     Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Try
 
-            If isexit Then
+            If isexit Or e.CloseReason = CloseReason.WindowsShutDown Then
             Else
-                ' Closing the window only hides it. The Exit menu item is the only place that sets
-                ' isexit and lets the form close.
+                ' Closing the window only hides it. Only the Exit menu item, which sets isexit, and
+                ' a Windows logoff or shutdown let the form close.
                 e.Cancel = True
                 Me.Hide()
             End If
@@ -305,7 +305,7 @@ Public Class Form1
         End Try
     End Sub
 
-    Private Sub NotifyIcon1_BalloonTipClosed(ByVal sender As Object, ByVal e As System.EventArgs) Handles NotifyIcon1.BalloonTipClosed
+    Private Sub NotifyIcon1_BalloonTipClosed(ByVal sender As Object, ByVal e As System.EventArgs) Handles NotifyIcon1.BalloonTipClosed, NotifyIcon1.BalloonTipClicked
         isBalloonTipClosed = True
     End Sub
 
@@ -326,13 +326,13 @@ Public Class Form1
         Me.Close()
     End Sub
 
-    Private Sub TextBox2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox2.TextChanged
+    Private Sub TextBox2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox2.Leave
         If Not IsNumeric(TextBox2.Text) Then
             MsgBox("Please enter number only", MsgBoxStyle.Information)
             TextBox2.Text = 3000
         Else
-            ' Intervals under 1000 ms are replaced by 3000. Setting Text fires this handler again,
-            ' and 3000 passes both checks.
+            ' Intervals under 1000 ms are replaced by 3000. The box is checked when the focus leaves
+            ' it, so a value can be typed one digit at a time.
             If TextBox2.Text < 1000 Then
                 TextBox2.Text = 3000
             End If

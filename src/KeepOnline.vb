@@ -315,7 +315,7 @@ Public Class KeepOnline
     Private Sub TextBox_timer_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox_timer.TextChanged
         If IsNumeric(TextBox_timer.Text.Trim) = True Then
             timer_timing = CInt(TextBox_timer.Text.Trim)
-        Else
+        ElseIf TextBox_timer.Text.Trim.Length > 0 Then
             MsgBox("Input not evaluated as a number", MsgBoxStyle.Information + MsgBoxStyle.OkOnly)
             ' Resetting the text re-enters this handler, which then stores 60. CInt rounds to
             ' even, so "2.5" gives 2.
@@ -327,7 +327,7 @@ Public Class KeepOnline
     Private Sub ToolStripTextBox1_timeout_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripTextBox1_timeout.TextChanged
         If IsNumeric(ToolStripTextBox1_timeout.Text.Trim) = True Then
             timer_timeout = CInt(ToolStripTextBox1_timeout.Text.Trim)
-        Else
+        ElseIf ToolStripTextBox1_timeout.Text.Trim.Length > 0 Then
             MsgBox("Input not evaluated as a number", MsgBoxStyle.Information + MsgBoxStyle.OkOnly)
             ' Resetting the text re-enters this handler, which then stores 60.
             ToolStripTextBox1_timeout.Text = "60"
@@ -440,19 +440,22 @@ Public Class KeepOnline
         wReq.Timeout = timer_timeout * 1000
         Dim receivedata As String = ""
         Try
-            Dim responseData As System.Net.WebResponse = wReq.GetResponse
-            Dim pagestream As Stream = responseData.GetResponseStream
-            ' Open data stream:
-            Dim Reader As New StreamReader(pagestream, Encoding.UTF8)
-            ' read data
-            receivedata = Reader.ReadToEnd
+            Using responseData As System.Net.WebResponse = wReq.GetResponse
+                Dim pagestream As Stream = responseData.GetResponseStream
+                ' Open data stream:
+                Dim Reader As New StreamReader(pagestream, Encoding.UTF8)
+                ' read data
+                receivedata = Reader.ReadToEnd
 
-            pagestream.Flush()
-            pagestream.Close()
-            Reader.Close()
-            responseData.Close()
+                pagestream.Flush()
+                pagestream.Close()
+                Reader.Close()
+                responseData.Close()
+            End Using
             ShowProgress("pass", get_time_span(s), targeturl)
         Catch ex As Exception
+            ' An error status comes with a response that must be closed to free its connection.
+            If TypeOf ex Is WebException AndAlso CType(ex, WebException).Response IsNot Nothing Then CType(ex, WebException).Response.Close()
             ShowProgress("WebRequest", get_time_span(s), ex.Message)
         End Try
 
@@ -492,9 +495,9 @@ Public Class KeepOnline
             myPingReply = myPing.Send(hostAddress, timeout, bytes1, myPingOptions)
             If myPingReply.Status = System.Net.NetworkInformation.IPStatus.Success Then
                 Dim returnmsg As String = ""
-                ' A target containing ':' is treated as IPv6. The IPv4 branch reads Options.Ttl,
-                ' which IPv6 replies do not provide.
-                If target.Contains(":") = True Then
+                ' The reply's address family decides, as a host name can resolve to IPv6. The IPv4
+                ' branch reads Options.Ttl, which IPv6 replies do not provide.
+                If myPingReply.Address.AddressFamily = System.Net.Sockets.AddressFamily.InterNetworkV6 Then
                     'ipv6
                     temp = "BYTES={0} TIME={1}ms, LinkLocal={2} ScopeID={3} Multicast={4} SiteLocal={5} Teredo={6}, {7}"
                     returnmsg = String.Format(temp, myPingReply.Buffer.Length.ToString, myPingReply.RoundtripTime, myPingReply.Address.IsIPv6LinkLocal, myPingReply.Address.ScopeId(), myPingReply.Address.IsIPv6Multicast(), myPingReply.Address.IsIPv6SiteLocal, myPingReply.Address.IsIPv6Teredo(), target)
@@ -642,7 +645,7 @@ Public Class KeepOnline
             shortcut = CType(WshShell.CreateShortcut(FileName), IWshRuntimeLibrary.IWshShortcut)
             ' Set the shortcut object properties
             With shortcut
-                .TargetPath = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location)
+                .TargetPath = System.Reflection.Assembly.GetExecutingAssembly().Location
                 .WindowStyle = 1I
                 .Description = "A description for the shortcut.."
                 .WorkingDirectory = Application.StartupPath()
@@ -664,7 +667,7 @@ Public Class KeepOnline
                     TextBox_pingbuffer.Text = 32
                 End If
                 pingbuffer = TextBox_pingbuffer.Text
-            Else
+            ElseIf TextBox_pingbuffer.Text.Trim.Length > 0 Then
                 MsgBox("you kidding me?", MsgBoxStyle.OkOnly)
                 TextBox_pingbuffer.Text = 32
             End If

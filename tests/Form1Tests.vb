@@ -46,11 +46,14 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub Watch_ReachableTarget_ShowsConnected()
+    Public Sub Watch_ShowsConnectedUntilTheTargetStopsResolving()
         Start("ip=127.0.0.1" & vbCrLf & "timer=1000" & vbCrLf)
 
         Assert.True(WaitFor(Function() form.Label4.Text = "connected"))
         Assert.Contains(" : connected 127.0.0.1", form.RichTextBox1.Text)
+
+        GetType(Form1).GetField("getip", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(form, "a..invalid")
+        Assert.True(WaitFor(Function() form.Label4.Text = "disconnected"))
     End Sub
 
     <Fact>
@@ -71,6 +74,11 @@ Public Class Form1Tests
         Assert.Equal("disconnected", balloon(False))
         Assert.Equal("Target is disconnected : 127.0.0.1", form.NotifyIcon1.BalloonTipText)
         Assert.Equal("connected", balloon(True))
+
+        Raise(form.NotifyIcon1, "OnBalloonTipShown", EventArgs.Empty)
+        Raise(form.NotifyIcon1, "OnBalloonTipClicked", EventArgs.Empty)
+        form.showtip(False)
+        Assert.Equal("disconnected", form.NotifyIcon1.BalloonTipTitle)
     End Sub
 
     <Fact>
@@ -107,12 +115,17 @@ Public Class Form1Tests
     Public Sub FieldChecks_ReplaceBadIntervalsAndTargets()
         Start("ip=127.0.0.1" & vbCrLf & "timer=60000" & vbCrLf)
 
+        For Each typed As String In {"", "5", "50", "500", "5000"}
+            Assert.Empty(Messages(Sub() form.TextBox2.Text = typed))
+        Next
+        Assert.Equal("5000", form.TextBox2.Text)
         For Each bad As String In {"abc", ""}
-            Assert.Equal({"Please enter number only"}, Messages(Sub() form.TextBox2.Text = bad))
+            form.TextBox2.Text = bad
+            Assert.Equal({"Please enter number only"}, Messages(Sub() Leave(form.TextBox2)))
             Assert.Equal("3000", form.TextBox2.Text)
         Next
-        form.TextBox2.Text = "1500"
-        Assert.Empty(Messages(Sub() form.TextBox2.Text = "999"))
+        form.TextBox2.Text = "999"
+        Assert.Empty(Messages(Sub() Leave(form.TextBox2)))
         Assert.Equal("3000", form.TextBox2.Text)
 
         For Each bad As String In {"www.Briroza.example", "203.0.113.10", " "}
@@ -143,6 +156,9 @@ Public Class Form1Tests
         form.Close()
         Assert.False(form.Visible)
         Assert.False(form.IsDisposed)
+        Dim shutdown As New FormClosingEventArgs(CloseReason.WindowsShutDown, False)
+        Raise(form, "OnFormClosing", shutdown)
+        Assert.False(shutdown.Cancel)
 
         form.ShowDialogToolStripMenuItem.PerformClick()
         form.WindowState = FormWindowState.Minimized

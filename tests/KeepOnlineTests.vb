@@ -15,9 +15,7 @@ Public Class KeepOnlineTests
     Private control As KeepOnline
 
     ''' <summary>
-    ''' Builds and shows the control. Mono's tool strip text boxes raise TextChanged before their
-    ''' text is set, so building it opens message boxes; they are closed and returned with any
-    ''' that loading opens.
+    ''' Builds and shows the control, and closes and returns any message boxes that loading opens.
     ''' </summary>
     Private Function Show(Optional ByVal completed As KeepOnline.completedEventHandler = Nothing) As List(Of String)
         Return Messages(
@@ -231,7 +229,7 @@ Public Class KeepOnlineTests
         Dim other As String = Path.GetTempFileName()
         KeepOnline.CreateShortCut1(other)
         Assert.Contains("WorkingDirectory=" & Application.StartupPath, File.ReadAllLines(other))
-        Assert.Contains("TargetPath=" & Path.GetDirectoryName(GetType(KeepOnline).Assembly.Location), File.ReadAllLines(other))
+        Assert.Contains("TargetPath=" & GetType(KeepOnline).Assembly.Location, File.ReadAllLines(other))
         File.Delete(other)
     End Sub
 

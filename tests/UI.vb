@@ -57,6 +57,11 @@ Module UI
         GetType(Control).GetMethod("OnClick", Members).Invoke(box, New Object() {EventArgs.Empty})
     End Sub
 
+    ''' <summary>Moves the focus out of a box, as a click elsewhere does.</summary>
+    Sub Leave(ByVal box As Control)
+        GetType(Control).GetMethod("OnLeave", Members).Invoke(box, New Object() {EventArgs.Empty})
+    End Sub
+
     ''' <summary>A file in the folder that the program reads its settings from.</summary>
     Function Beside(ByVal name As String) As String
         Return Path.Combine(Application.StartupPath, name)
