@@ -125,7 +125,7 @@ Public Class Form1
 
         Try
             Dim t As Thread = New Threading.Thread(AddressOf Me.gettarget)
-            t.IsBackground() = True
+            t.IsBackground = True
             t.Start()
         Catch ex As Exception
 
@@ -175,7 +175,6 @@ Public Class Form1
         startup()
 
         Try
-            Me.Hide()
             Me.Hide()
         Catch ex As Exception
 

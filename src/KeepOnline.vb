@@ -386,8 +386,8 @@ Public Class KeepOnline
 
         Dim s As DateTime = DateTime.Now()
         Dim targeturl As String = target
-        If targeturl.ToLower.StartsWith("http://") = Nothing Then
-            If targeturl.ToLower.StartsWith("https://") = Nothing Then
+        If targeturl.ToLower.StartsWith("http://") = False Then
+            If targeturl.ToLower.StartsWith("https://") = False Then
                 targeturl = String.Format("{0}{1}", "http://", targeturl)
             End If
         End If
@@ -396,7 +396,7 @@ Public Class KeepOnline
         Dim wReq As System.Net.WebRequest
         Try
 
-            wReq = DirectCast(System.Net.WebRequest.Create(targeturl), System.Net.WebRequest)
+            wReq = System.Net.WebRequest.Create(targeturl)
             proxy = New WebProxy(targeturl, True)
 
         Catch ex As Exception
@@ -528,7 +528,7 @@ Public Class KeepOnline
         Return tt
     End Function
 
-    Public Sub ShowProgress(ByVal [message01] As String, ByVal message02 As String, ByVal message03 As String)
+    Public Sub ShowProgress(ByVal message01 As String, ByVal message02 As String, ByVal message03 As String)
         Dim e As EventArgs = New MyProgressEvents(message01, message02, message03)
         ' Probes run on a worker thread, so the row is marshalled to the UI thread with
         ' BeginInvoke. That means id_counter, ListView1 and the log file are only touched there,
@@ -594,7 +594,7 @@ Public Class KeepOnline
             ' With no selection this index throws. The exception is swallowed, so nothing is
             ' copied.
             With ListView1.SelectedItems.Item(0)
-                toto = String.Format("id={0} date={1} response={2} time={3} status={4}", .SubItems.Item(0).Text.ToString.Trim, .SubItems.Item(1).Text.ToString.Trim, .SubItems.Item(2).Text.ToString.Trim, .SubItems.Item(3).Text.ToString.Trim, .SubItems.Item(4).Text.ToString.Trim)
+                toto = String.Format("id={0} date={1} response={2} time={3} status={4}", .SubItems.Item(0).Text.Trim, .SubItems.Item(1).Text.Trim, .SubItems.Item(2).Text.Trim, .SubItems.Item(3).Text.Trim, .SubItems.Item(4).Text.Trim)
             End With
             My.Computer.Clipboard.SetText(toto)
         Catch ex As Exception
@@ -607,7 +607,7 @@ Public Class KeepOnline
             Dim toto As String = ""
             For i As Integer = 0 To ListView1.Items.Count - 1
                 With ListView1.Items.Item(i)
-                    toto += String.Format("id={0} date={1} response={2} time={3} status={4}{5}", .SubItems.Item(0).Text.ToString.Trim, .SubItems.Item(1).Text.ToString.Trim, .SubItems.Item(2).Text.ToString.Trim, .SubItems.Item(3).Text.ToString.Trim, .SubItems.Item(4).Text.ToString.Trim, vbCrLf)
+                    toto += String.Format("id={0} date={1} response={2} time={3} status={4}{5}", .SubItems.Item(0).Text.Trim, .SubItems.Item(1).Text.Trim, .SubItems.Item(2).Text.Trim, .SubItems.Item(3).Text.Trim, .SubItems.Item(4).Text.Trim, vbCrLf)
                 End With
             Next
 
@@ -646,7 +646,7 @@ Public Class KeepOnline
             ' Set the shortcut object properties
             With shortcut
                 .TargetPath = System.Reflection.Assembly.GetExecutingAssembly().Location
-                .WindowStyle = 1I
+                .WindowStyle = 1
                 .Description = "A description for the shortcut.."
                 .WorkingDirectory = Application.StartupPath()
                 .IconLocation = System.Reflection.Assembly.GetExecutingAssembly().Location & ", 0"

@@ -12,8 +12,8 @@ Public Class MacAddressToIpv6
 
         Try
 
-            Dim half_width As Integer = CInt((GroupBox1.Width / 2))
-            Dim half_width_ff As Integer = CInt((Me.Width / 2))
+            Dim half_width As Integer = CInt(GroupBox1.Width / 2)
+            Dim half_width_ff As Integer = CInt(Me.Width / 2)
             With GroupBox1
                 .Location = New Point((half_width_ff - half_width), .Location.Y)
             End With
