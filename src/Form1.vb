@@ -147,12 +147,7 @@ Public Class Form1
 
         ' A ping that throws, as for a name that no longer resolves, counts as disconnected.
         Try
-            Dim b As Boolean = My.Computer.Network.Ping(getip)
-            If b Then
-                networkstate = True
-            Else
-                networkstate = False
-            End If
+            networkstate = My.Computer.Network.Ping(getip)
         Catch ex As Exception
             networkstate = False
         End Try

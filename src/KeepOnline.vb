@@ -471,7 +471,6 @@ Public Class KeepOnline
             Dim myPingOptions As System.Net.NetworkInformation.PingOptions
             Dim myPingReply As System.Net.NetworkInformation.PingReply
             Dim bytes1() As Byte
-            Dim hostAddress As String = target
             Dim str1 As String = "aaaaaaaaaaaaaaaaaaaaaaaaaaaaaaaa"
             Dim num As Integer
             Dim temp As String
@@ -492,7 +491,7 @@ Public Class KeepOnline
             bytes1 = System.Text.Encoding.ASCII.GetBytes(str1)
 
             Dim timeout As Integer = timer_timeout * 1000
-            myPingReply = myPing.Send(hostAddress, timeout, bytes1, myPingOptions)
+            myPingReply = myPing.Send(target, timeout, bytes1, myPingOptions)
             If myPingReply.Status = System.Net.NetworkInformation.IPStatus.Success Then
                 Dim returnmsg As String = ""
                 ' The reply's address family decides, as a host name can resolve to IPv6. The IPv4
@@ -517,15 +516,11 @@ Public Class KeepOnline
     End Sub
 
     Public Function get_time_span(ByVal point As DateTime) As String
-        Dim line01 As DateTime = point
-        Dim line02 As DateTime = Now
-        Dim ts As TimeSpan = line02.Subtract(line01).Duration
-        Dim r As DateTime = New DateTime(ts.Ticks)
+        Dim ts As TimeSpan = Now.Subtract(point).Duration
 
         ' Only the seconds and milliseconds parts are shown, with milliseconds padded to three
         ' digits. For example, 1 s 5 ms gives "1.005".
-        Dim tt As String = String.Format("{0}.{1:000}", ts.Seconds, ts.Milliseconds)
-        Return tt
+        Return String.Format("{0}.{1:000}", ts.Seconds, ts.Milliseconds)
     End Function
 
     Public Sub ShowProgress(ByVal message01 As String, ByVal message02 As String, ByVal message03 As String)
