@@ -304,10 +304,8 @@ Public Class KeepOnline
                 End If
             Case True
                 startup_enable = True
-                ' This local spath shadows the settings-path field, so the settings file location
-                ' is unchanged.
-                Dim spath As String = Application.StartupPath & "\KeepNetworkAlive.exe"
-                CreateShortCut(spath)
+                Dim exe_path As String = Application.StartupPath & "\KeepNetworkAlive.exe"
+                CreateShortCut(exe_path)
         End Select
 
     End Sub
@@ -470,16 +468,16 @@ Public Class KeepOnline
             Dim myPing As System.Net.NetworkInformation.Ping
             Dim myPingOptions As System.Net.NetworkInformation.PingOptions
             Dim myPingReply As System.Net.NetworkInformation.PingReply
-            Dim bytes1() As Byte
-            Dim str1 As String = "aaaaaaaaaaaaaaaaaaaaaaaaaaaaaaaa"
+            Dim payload_bytes() As Byte
+            Dim payload As String = "aaaaaaaaaaaaaaaaaaaaaaaaaaaaaaaa"
             Dim num As Integer
-            Dim temp As String
+            Dim reply_format As String
             ' The payload is pingbuffer bytes of "a". The 32-character literal already covers the
             ' default of 32.
             If pingbuffer <> 32 Then
-                str1 = ""
+                payload = ""
                 For num = 1 To pingbuffer
-                    str1 += "a"
+                    payload += "a"
                 Next
             End If
 
@@ -488,22 +486,22 @@ Public Class KeepOnline
             ' With DontFragment set, a payload larger than the path allows returns a status other
             ' than Success instead of being split.
             myPingOptions.DontFragment = True
-            bytes1 = System.Text.Encoding.ASCII.GetBytes(str1)
+            payload_bytes = System.Text.Encoding.ASCII.GetBytes(payload)
 
             Dim timeout As Integer = timer_timeout * 1000
-            myPingReply = myPing.Send(target, timeout, bytes1, myPingOptions)
+            myPingReply = myPing.Send(target, timeout, payload_bytes, myPingOptions)
             If myPingReply.Status = System.Net.NetworkInformation.IPStatus.Success Then
                 Dim returnmsg As String = ""
                 ' The reply's address family decides, as a host name can resolve to IPv6. The IPv4
                 ' branch reads Options.Ttl, which IPv6 replies do not provide.
                 If myPingReply.Address.AddressFamily = System.Net.Sockets.AddressFamily.InterNetworkV6 Then
                     'ipv6
-                    temp = "BYTES={0} TIME={1}ms, LinkLocal={2} ScopeID={3} Multicast={4} SiteLocal={5} Teredo={6}, {7}"
-                    returnmsg = String.Format(temp, myPingReply.Buffer.Length.ToString, myPingReply.RoundtripTime, myPingReply.Address.IsIPv6LinkLocal, myPingReply.Address.ScopeId(), myPingReply.Address.IsIPv6Multicast(), myPingReply.Address.IsIPv6SiteLocal, myPingReply.Address.IsIPv6Teredo(), target)
+                    reply_format = "BYTES={0} TIME={1}ms, LinkLocal={2} ScopeID={3} Multicast={4} SiteLocal={5} Teredo={6}, {7}"
+                    returnmsg = String.Format(reply_format, myPingReply.Buffer.Length.ToString, myPingReply.RoundtripTime, myPingReply.Address.IsIPv6LinkLocal, myPingReply.Address.ScopeId(), myPingReply.Address.IsIPv6Multicast(), myPingReply.Address.IsIPv6SiteLocal, myPingReply.Address.IsIPv6Teredo(), target)
                 Else
                     'ipv4
-                    temp = "{0},{1} BYTES={2} TIME={3}ms TTL={4}"
-                    returnmsg = String.Format(temp, target, myPingReply.Address.ToString, myPingReply.Buffer.Length, myPingReply.RoundtripTime, myPingReply.Options.Ttl)
+                    reply_format = "{0},{1} BYTES={2} TIME={3}ms TTL={4}"
+                    returnmsg = String.Format(reply_format, target, myPingReply.Address.ToString, myPingReply.Buffer.Length, myPingReply.RoundtripTime, myPingReply.Options.Ttl)
                 End If
 
                 ShowProgress("pass", get_time_span(t), returnmsg)
@@ -550,15 +548,15 @@ Public Class KeepOnline
 
         Try
             If log_enable = True Then
-                Dim server_path As String = Application.StartupPath + "\LOG\"
-                If System.IO.Directory.Exists(server_path) = False Then
-                    System.IO.Directory.CreateDirectory(server_path)
+                Dim log_path As String = Application.StartupPath + "\LOG\"
+                If System.IO.Directory.Exists(log_path) = False Then
+                    System.IO.Directory.CreateDirectory(log_path)
                 End If
 
                 ' Logs go to one file per calendar day, named yyyyMMdd.txt. The line format
                 ' matches the clipboard copy format.
-                server_path += Now.ToString("yyyyMMdd") + ".txt"
-                Dim sw As StreamWriter = File.AppendText(server_path)
+                log_path += Now.ToString("yyyyMMdd") + ".txt"
+                Dim sw As StreamWriter = File.AppendText(log_path)
                 sw.WriteLine(String.Format("id={0} date={1} response={2} time={3} status={4}", id_counter, Now.ToString.Trim, e.get_message01, e.get_message02, e.get_message03))
                 sw.Flush()
                 sw.Close()
@@ -585,13 +583,13 @@ Public Class KeepOnline
 
     Private Sub CopyToClipboardToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CopyToClipboardToolStripMenuItem.Click
         Try
-            Dim toto As String = ""
+            Dim clipboard_text As String = ""
             ' With no selection this index throws. The exception is swallowed, so nothing is
             ' copied.
             With ListView1.SelectedItems.Item(0)
-                toto = String.Format("id={0} date={1} response={2} time={3} status={4}", .SubItems.Item(0).Text.Trim, .SubItems.Item(1).Text.Trim, .SubItems.Item(2).Text.Trim, .SubItems.Item(3).Text.Trim, .SubItems.Item(4).Text.Trim)
+                clipboard_text = String.Format("id={0} date={1} response={2} time={3} status={4}", .SubItems.Item(0).Text.Trim, .SubItems.Item(1).Text.Trim, .SubItems.Item(2).Text.Trim, .SubItems.Item(3).Text.Trim, .SubItems.Item(4).Text.Trim)
             End With
-            My.Computer.Clipboard.SetText(toto)
+            My.Computer.Clipboard.SetText(clipboard_text)
         Catch ex As Exception
 
         End Try
@@ -599,14 +597,14 @@ Public Class KeepOnline
 
     Private Sub CopyAllToClipboardToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CopyAllToClipboardToolStripMenuItem.Click
         Try
-            Dim toto As String = ""
+            Dim clipboard_text As String = ""
             For i As Integer = 0 To ListView1.Items.Count - 1
                 With ListView1.Items.Item(i)
-                    toto += String.Format("id={0} date={1} response={2} time={3} status={4}{5}", .SubItems.Item(0).Text.Trim, .SubItems.Item(1).Text.Trim, .SubItems.Item(2).Text.Trim, .SubItems.Item(3).Text.Trim, .SubItems.Item(4).Text.Trim, vbCrLf)
+                    clipboard_text += String.Format("id={0} date={1} response={2} time={3} status={4}{5}", .SubItems.Item(0).Text.Trim, .SubItems.Item(1).Text.Trim, .SubItems.Item(2).Text.Trim, .SubItems.Item(3).Text.Trim, .SubItems.Item(4).Text.Trim, vbCrLf)
                 End With
             Next
 
-            My.Computer.Clipboard.SetText(toto)
+            My.Computer.Clipboard.SetText(clipboard_text)
         Catch ex As Exception
 
         End Try

@@ -12,10 +12,10 @@ Public Class MacAddressToIpv6
 
         Try
 
-            Dim half_width As Integer = CInt(GroupBox1.Width / 2)
-            Dim half_width_ff As Integer = CInt(Me.Width / 2)
+            Dim half_group_width As Integer = CInt(GroupBox1.Width / 2)
+            Dim half_control_width As Integer = CInt(Me.Width / 2)
             With GroupBox1
-                .Location = New Point((half_width_ff - half_width), .Location.Y)
+                .Location = New Point(half_control_width - half_group_width, .Location.Y)
             End With
         Catch ex As Exception
 
@@ -33,13 +33,13 @@ Public Class MacAddressToIpv6
 
         ' Entries holding ":" go to the IPv6 box and those holding "." to the IPv4 box. When
         ' several match, the last one wins, and an entry holding both fills both boxes.
-        Dim data_s() As String = GetIpAddress_details.getlocalhostnameipaddress2.Split("/"c)
-        For Each item_dat As String In data_s
-            If item_dat.Contains(":") = True Then
-                Me.TextBox_ipv6.Text = item_dat.ToUpper.Trim
+        Dim addresses() As String = GetIpAddress_details.getlocalhostnameipaddress2.Split("/"c)
+        For Each address As String In addresses
+            If address.Contains(":") = True Then
+                Me.TextBox_ipv6.Text = address.ToUpper.Trim
             End If
-            If item_dat.Contains(".") = True Then
-                Me.TextBox_ip_address.Text = item_dat.ToUpper.Trim
+            If address.Contains(".") = True Then
+                Me.TextBox_ip_address.Text = address.ToUpper.Trim
             End If
         Next
 
